@@ -35,7 +35,7 @@ Public Class frmUpdate
                     .Referer = "http://update-check.com"
                 End With
 
-                Dim Result As Utility.Http.HttpResponse = Http.GetResponse(Utility.Http.Verb.GET, "http://www.update-server.example/latestversion.txt", Nothing, Nothing)
+                Dim Result As Utility.Http.HttpResponse = Http.GetResponse(Utility.Http.Verb.GET, Configuration.ConfigurationManager.AppSettings("UpdateUrl"), Nothing, Nothing)
                 If IsNothing(Result.Error) = False Then
                     MessageBox.Show("Unable connect to the update server.", "Update Check Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -51,9 +51,9 @@ Public Class frmUpdate
                 Dim Version2 As Integer = Split(Version, ".")(1)
                 Dim Version3 As Integer = Split(Version, ".")(2)
                 Dim NewVersion As String = Split(Result.Html, "::")(0)
-                Dim NewVersion1 As Integer = Split(NewVersion, ".")(1)
-                Dim NewVersion2 As Integer = Split(NewVersion, ".")(2)
-                Dim NewVersion3 As Integer = Split(NewVersion, ".")(3)
+                Dim NewVersion1 As Integer = Split(NewVersion, ".")(0)
+                Dim NewVersion2 As Integer = Split(NewVersion, ".")(1)
+                Dim NewVersion3 As Integer = Split(NewVersion, ".")(2)
 
                 ' Kept for btnYes_Click, which opens it only if it is an absolute http or https
                 ' address.

@@ -1,0 +1,5 @@
+''' <summary>
+''' One file waiting in Containers.DownloadQueue.
+''' </summary>
+Public Class FileDownload
+End Class

@@ -7,7 +7,6 @@ Namespace My
             MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
             Me.IsSingleInstance = False
             Me.EnableVisualStyles = True
-            Me.SaveMySettingsOnExit = True
             ' frmUpdate opens frmMain and then closes itself, so the program runs until every form is closed.
             Me.ShutDownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterAllFormsClose
         End Sub

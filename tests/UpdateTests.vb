@@ -13,9 +13,9 @@ Public Class UpdateTests
             Dim Serve As New Threading.Thread(
                 Sub()
                     Try
+                        Dim Body As Byte() = Text.Encoding.UTF8.GetBytes(Reply)
                         Do
                             Dim Context As Net.HttpListenerContext = Listener.GetContext()
-                            Dim Body As Byte() = Text.Encoding.UTF8.GetBytes(Reply)
                             Context.Response.OutputStream.Write(Body, 0, Body.Length)
                             Context.Response.Close()
                         Loop
@@ -59,15 +59,15 @@ Public Class UpdateTests
     <InlineData(Nothing, "Update Check Failed")>
     <InlineData("1.3.0", "Update Not Found")>
     Public Sub BadOrNoReplyShowsError(ByVal Reply As String, ByVal Title As String)
-        Dim Running As Server = If(Reply Is Nothing, Nothing, New Server(Reply))
-        Dim Form As New frmUpdate
-        Form.Show()
-        Assert.True(Pump.Until(Function() Pump.OpenForm(Title) IsNot Nothing))
-        Dim Message As Form = Pump.OpenForm(Title)
-        Message.Invoke(New Action(AddressOf Message.Close))
-        Assert.False(Form.btnYes.Enabled)
-        Form.Close()
-        If Running IsNot Nothing Then Running.Dispose()
+        Using Running As Server = If(Reply Is Nothing, Nothing, New Server(Reply))
+            Dim Form As New frmUpdate
+            Form.Show()
+            Assert.True(Pump.Until(Function() Pump.OpenForm(Title) IsNot Nothing))
+            Dim Message As Form = Pump.OpenForm(Title)
+            Message.Invoke(New Action(AddressOf Message.Close))
+            Assert.False(Form.btnYes.Enabled)
+            Form.Close()
+        End Using
     End Sub
 
     <Fact>

@@ -17,7 +17,7 @@ Public Class frmSettings
     Private Sub Serialize()
         ' The file sits beside the executable and is overwritten on each save.
         Dim SettingsFile As String = String.Format("{0}\{1}", Application.StartupPath, "settings.xml")
-        ' Write errors are caught and dropped, so OK closes the form either way.
+        ' A write error is shown; OK closes the form either way.
         Try
             Using s = New StreamWriter(SettingsFile)
                 Dim x As New XmlSerializer(GetType(Settings))
@@ -26,6 +26,7 @@ Public Class frmSettings
                 s.Close()
             End Using
         Catch ex As Exception
+            MessageBox.Show("Unable to save the settings.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Function GetPath() As String
@@ -46,8 +47,9 @@ Public Class frmSettings
         Return String.Empty
     End Function
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        ' A cancelled dialog returns an empty string, which replaces the typed path.
-        Me.txtDownloadPath.Text = Me.GetPath
+        ' A cancelled dialog returns an empty string, which leaves the typed path as it is.
+        Dim Path As String = Me.GetPath
+        If Not String.IsNullOrEmpty(Path) Then Me.txtDownloadPath.Text = Path
     End Sub
 
     Private Function FindFFmpeg(ByVal Path As String) As Boolean

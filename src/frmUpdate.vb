@@ -38,12 +38,16 @@ Public Class frmUpdate
                 Dim Result As Utility.Http.HttpResponse = Http.GetResponse(Utility.Http.Verb.GET, Configuration.ConfigurationManager.AppSettings("UpdateUrl"), Nothing, Nothing)
                 If IsNothing(Result.Error) = False Then
                     MessageBox.Show("Unable connect to the update server.", "Update Check Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Call FormCommand(frmMain, "open")
+                    Call FormCommand(Me, "close")
                     Exit Sub
                 End If
                 ' The reply is expected as version::url. Text before the first :: is the version,
                 ' and the next piece is the download address.
                 If Not Result.Html.Contains("::") Then
                     MessageBox.Show("Unable to check for a valid update.", "Update Not Found", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Call FormCommand(frmMain, "open")
+                    Call FormCommand(Me, "close")
                     Exit Sub
                 End If
 
@@ -60,21 +64,23 @@ Public Class frmUpdate
                 Me.Url = Split(Result.Html, "::")(1)
 
                 If (NewVersion1 > Version1) Or _
-                   (NewVersion2 > Version2) Or _
-                   (NewVersion3 > Version3) Then
+                   (NewVersion1 = Version1 And NewVersion2 > Version2) Or _
+                   (NewVersion1 = Version1 And NewVersion2 = Version2 And NewVersion3 > Version3) Then
 
                     Call Beep()
                     Call Me.UpdateControl(Me.lblStatus, "A new update is now available for Youku Downloader!")
                     Call Me.UpdateControl(Me.btnYes, "true")
+                    Me.UpdateControl(Me.ProgressBar1, "100")
                 Else
                     ' With no update, the main form is shown first and then this one closes.
                     Call FormCommand(frmMain, "open")
                     Call FormCommand(Me, "close")
                 End If
-
-                Me.UpdateControl(Me.ProgressBar1, "100")
             End Using
         Catch ex As Exception
+            MessageBox.Show("Unable to check for a valid update.", "Update Not Found", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Call FormCommand(frmMain, "open")
+            Call FormCommand(Me, "close")
         End Try
     End Sub
 

@@ -58,15 +58,17 @@ Public Class UpdateTests
     <Theory>
     <InlineData(Nothing, "Update Check Failed")>
     <InlineData("1.3.0", "Update Not Found")>
-    Public Sub BadOrNoReplyShowsError(ByVal Reply As String, ByVal Title As String)
+    <InlineData("1.3::http://127.0.0.1/setup.exe", "Update Not Found")>
+    Public Sub BadOrNoReplyShowsErrorThenOpensMain(ByVal Reply As String, ByVal Title As String)
         Using Running As Server = If(Reply Is Nothing, Nothing, New Server(Reply))
             Dim Form As New frmUpdate
             Form.Show()
             Assert.True(Pump.Until(Function() Pump.OpenForm(Title) IsNot Nothing))
             Dim Message As Form = Pump.OpenForm(Title)
-            Message.Invoke(New Action(AddressOf Message.Close))
             Assert.False(Form.btnYes.Enabled)
-            Form.Close()
+            Message.Invoke(New Action(AddressOf Message.Close))
+            Assert.True(Pump.Until(Function() Form.IsDisposed))
+            Application.OpenForms.OfType(Of frmMain)().Single().Close()
         End Using
     End Sub
 

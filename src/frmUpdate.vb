@@ -87,7 +87,7 @@ Public Class frmUpdate
     ''' <summary>
     ''' Matches FormCommand's signature so Invoke can call it again on the UI thread.
     ''' </summary>
-    Private Delegate Sub _CloseForm(ByVal Form As Form, ByVal Command As String)
+    Private Delegate Sub _FormCommand(ByVal Form As Form, ByVal Command As String)
     ''' <summary>
     ''' Thread safe method of interacting with Forms.
     ''' </summary>
@@ -95,7 +95,7 @@ Public Class frmUpdate
     ''' <param name="Command">Command to give the form; close or open</param>
     Private Sub FormCommand(ByVal Form As Form, ByVal Command As String)
         If Me.InvokeRequired Then
-            Invoke(New _CloseForm(AddressOf FormCommand), Form, Command)
+            Invoke(New _FormCommand(AddressOf FormCommand), Form, Command)
         Else
             If Command = "close" Then
                 Form.Close()

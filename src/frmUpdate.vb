@@ -128,8 +128,8 @@ Public Class frmUpdate
                     PRB.Visible = False
                 End If
             ElseIf TypeOf C Is Youku_Downloader.MetroButton Then
-                Dim CHK As Youku_Downloader.MetroButton = DirectCast(C, Youku_Downloader.MetroButton)
-                CHK.Enabled = CBool(T)
+                Dim BTN As Youku_Downloader.MetroButton = DirectCast(C, Youku_Downloader.MetroButton)
+                BTN.Enabled = CBool(T)
             End If
         End If
     End Sub
